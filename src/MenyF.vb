@@ -97,7 +97,7 @@ Public Class MenyF
 
             Using response As FtpWebResponse = request.GetResponse()
                 Using responseStream As Stream = response.GetResponseStream()
-                    Using fileStream As New FileStream(utFil, FileMode.Create)
+                    Using fileStream As New FileStream(utFil & ".ny", FileMode.Create)
                         Dim buffer(2047) As Byte
                         Dim read As Integer = 0
                         Do
@@ -112,6 +112,8 @@ Public Class MenyF
                     responseStream.Close()
                 End Using
             End Using
+            File.WriteAllBytes(utFil, File.ReadAllBytes(utFil & ".ny"))
+            File.Delete(utFil & ".ny")
             MessageBox.Show("Uppdateringen utfört!")
         End If
 
@@ -145,7 +147,7 @@ Public Class MenyF
 
             Using response As FtpWebResponse = request.GetResponse()
                 Using responseStream As Stream = response.GetResponseStream()
-                    Using fileStream As New FileStream(utFil, FileMode.Create)
+                    Using fileStream As New FileStream(utFil & ".ny", FileMode.Create)
                         Dim buffer(2047) As Byte
                         Dim read As Integer = 0
                         Do
@@ -160,6 +162,8 @@ Public Class MenyF
                     responseStream.Close()
                 End Using
             End Using
+            File.WriteAllBytes(utFil, File.ReadAllBytes(utFil & ".ny"))
+            File.Delete(utFil & ".ny")
             MessageBox.Show("Uppdateringen utfört!")
         End If
     End Sub
@@ -196,7 +200,7 @@ Public Class MenyF
 
             Using response As FtpWebResponse = request.GetResponse()
                 Using responseStream As Stream = response.GetResponseStream()
-                    Using fileStream As New FileStream(utFil, FileMode.Create)
+                    Using fileStream As New FileStream(utFil & ".ny", FileMode.Create)
                         Dim buffer(2047) As Byte
                         Dim read As Integer = 0
                         Do
@@ -211,6 +215,8 @@ Public Class MenyF
                     responseStream.Close()
                 End Using
             End Using
+            File.WriteAllBytes(utFil, File.ReadAllBytes(utFil & ".ny"))
+            File.Delete(utFil & ".ny")
             MessageBox.Show("Uppdateringen utfört!")
         End If
     End Sub
@@ -247,7 +253,7 @@ Public Class MenyF
 
             Using response As FtpWebResponse = request.GetResponse()
                 Using responseStream As Stream = response.GetResponseStream()
-                    Using fileStream As New FileStream(utFil, FileMode.Create)
+                    Using fileStream As New FileStream(utFil & ".ny", FileMode.Create)
                         Dim buffer(2047) As Byte
                         Dim read As Integer = 0
                         Do
@@ -262,6 +268,8 @@ Public Class MenyF
                     responseStream.Close()
                 End Using
             End Using
+            File.WriteAllBytes(utFil, File.ReadAllBytes(utFil & ".ny"))
+            File.Delete(utFil & ".ny")
             MessageBox.Show("Uppdateringen utfört!")
         End If
     End Sub
@@ -408,7 +416,7 @@ Public Class MenyF
 
             Using response As FtpWebResponse = request.GetResponse()
                 Using responseStream As Stream = response.GetResponseStream()
-                    Using fileStream As New FileStream(utFil, FileMode.Create)
+                    Using fileStream As New FileStream(utFil & ".ny", FileMode.Create)
                         Dim buffer(2047) As Byte
                         Dim read As Integer = 0
                         Do
@@ -423,6 +431,8 @@ Public Class MenyF
                     responseStream.Close()
                 End Using
             End Using
+            File.WriteAllBytes(utFil, File.ReadAllBytes(utFil & ".ny"))
+            File.Delete(utFil & ".ny")
             MessageBox.Show("Uppdateringen utfört!")
         End If
     End Sub

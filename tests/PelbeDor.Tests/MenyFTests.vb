@@ -91,6 +91,21 @@ Public Class MenyFTests
             Assert.False(File.Exists(utFil))
             Assert.Equal(2, KlickaOchSvara(meny.Controls("VOLFUP"), DialogResult.OK))
             Assert.Equal(nyBygge, File.ReadAllBytes(utFil))
+
+            ' The server stops in the middle of the next build: the installed program stays whole.
+            Using nasta As New FileStream(serverad, FileMode.Create)
+                nasta.SetLength(1L << 30)
+            End Using
+            Dim filer = Directory.GetFiles(sokvag).Length
+            Dim avbrott As New Threading.Thread(Sub()
+                                                     Do While Directory.GetFiles(sokvag).Length = filer AndAlso New FileInfo(utFil).Length = nyBygge.Length
+                                                         Threading.Thread.Sleep(1)
+                                                     Loop
+                                                     Process.GetProcessById(CInt(Environment.GetEnvironmentVariable("PELBEDOR_FTP_PID"))).Kill()
+                                                 End Sub) With {.IsBackground = True}
+            avbrott.Start()
+            Assert.Throws(Of Net.WebException)(Sub() KlickaOchSvara(meny.Controls("VOLFUP"), DialogResult.OK))
+            Assert.Equal(nyBygge, File.ReadAllBytes(utFil))
         End Using
     End Sub
 
