@@ -278,7 +278,6 @@ Public Class MenyF
         Try
 
             Dim line As String
-            Dim parracad As String
             'start of reading the file contents
 
             Dim sr As StreamReader
@@ -288,7 +287,7 @@ Public Class MenyF
 
                 line = sr.ReadLine
 
-                parracad = parserad(line)
+                parserad(line)
 
             Loop Until line Is Nothing
 
